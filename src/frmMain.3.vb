@@ -34,7 +34,7 @@ Partial Friend Class frmMain
 
 
         Dim strParams As String
-        Dim frmSplash As LibLorbetoWin.frmSplash
+        Dim frmSplash As LibSpacejockWin.frmSplash
 
         Try
 
@@ -45,22 +45,22 @@ Partial Friend Class frmMain
 
             ' DataPath must be found first, because the log file and SETTINGS_FILE are both built
             ' from it.
-            DataPath = New LibLorbetoWin.clsFindSettingsFolder().FindSettingsFolder("settings.ini", False)
+            DataPath = New LibSpacejockWin.clsFindSettingsFolder().FindSettingsFolder("settings.ini", False)
 
             ' Redirected before the first LogEvent so the startup entry goes into the data
             ' folder's log.
-            LibLorbetoWin.Globals.modGlobals.cLog.OverrideLogFilename(IO.Path.Combine(DataPath, "log.txt"))
+            LibSpacejockWin.Globals.modGlobals.cLog.OverrideLogFilename(IO.Path.Combine(DataPath, "log.txt"))
 
-            LibLorbetoWin.Globals.modGlobals.cLog.LogEvent("yCopy started", True)
+            LibSpacejockWin.Globals.modGlobals.cLog.LogEvent("yCopy started", True)
 
-            cJob = New LibLorbetoWin.SJCopy.clsJob
+            cJob = New LibSpacejockWin.SJCopy.clsJob
 
             SETTINGS_FILE = IO.Path.Combine(DataPath, "settings.ini")
 
-            LibLorbetoWin.Globals.modGlobals.cSettings.LoadSettings(SETTINGS_FILE)
-            LibLorbetoWin.Globals.modGlobals.cSettingsW.ReadWindowSettings("Main", Me, True)
+            LibSpacejockWin.Globals.modGlobals.cSettings.LoadSettings(SETTINGS_FILE)
+            LibSpacejockWin.Globals.modGlobals.cSettingsW.ReadWindowSettings("Main", Me, True)
 
-            frmSplash = New LibLorbetoWin.frmSplash(My.Resources.yCopy2Splash)
+            frmSplash = New LibSpacejockWin.frmSplash(My.Resources.yCopy2Splash)
             frmSplash.lblStatus.Text = "yCopy2 is loading"
             ' The splash is shown only for interactive starts. A command-line run shows no splash.
             If Command() = "" Then
@@ -68,7 +68,7 @@ Partial Friend Class frmMain
                 Application.DoEvents()
             End If
 
-            LibLorbetoWin.Globals.modGlobals.cLog.AddAction("Datapath: " & DataPath)
+            LibSpacejockWin.Globals.modGlobals.cLog.AddAction("Datapath: " & DataPath)
 
             SuppressChange = False
 
@@ -81,8 +81,8 @@ Partial Friend Class frmMain
                 ' boxes. ExitAfterRun makes DoRun end the process on those errors.
                 QuietRunning = True
 
-                LibLorbetoWin.Globals.modGlobals.cLog.AddAction("Command String: " & strParams)
-                LibLorbetoWin.Globals.modGlobals.cLog.WriteActionsToLog()
+                LibSpacejockWin.Globals.modGlobals.cLog.AddAction("Command String: " & strParams)
+                LibSpacejockWin.Globals.modGlobals.cLog.WriteActionsToLog()
 
                 ParseCommandLine(strParams)
                 ExitAfterRun = True
@@ -95,21 +95,21 @@ Partial Friend Class frmMain
 
                 ' Normal start
 
-                Updater = New LibLorbetoWin.frmUpdater(SETTINGS_FILE, True)
+                Updater = New LibSpacejockWin.frmUpdater(SETTINGS_FILE, True)
 
                 TimerUpdate.Enabled = True
 
                 frmSplash.lblStatus.Text = "yCopy2 loaded"
                 Application.DoEvents()
-                LibLorbetoWin.Globals.modGlobals.cDelay.Delay(0.75)
+                LibSpacejockWin.Globals.modGlobals.cDelay.Delay(0.75)
 
                 frmSplash.Hide()
                 WindowState = FormWindowState.Normal
-                LibLorbetoWin.Globals.modGlobals.cDelay.DoEventsForced()
+                LibSpacejockWin.Globals.modGlobals.cDelay.DoEventsForced()
 
                 ' Read again after WindowState is set to Normal, so the saved window settings
                 ' apply to the form being shown.
-                LibLorbetoWin.Globals.modGlobals.cSettingsW.ReadWindowSettings("Main", Me, True)
+                LibSpacejockWin.Globals.modGlobals.cSettingsW.ReadWindowSettings("Main", Me, True)
 
                 Hidden = False
                 Me.Show()
@@ -117,7 +117,7 @@ Partial Friend Class frmMain
             End If
 
         Catch ex As Exception
-            LibLorbetoWin.Globals.modGlobals.cLog.AddAction(ex, System.Reflection.MethodBase.GetCurrentMethod())
+            LibSpacejockWin.Globals.modGlobals.cLog.AddAction(ex, System.Reflection.MethodBase.GetCurrentMethod())
         End Try
     End Sub
 
@@ -127,19 +127,19 @@ Partial Friend Class frmMain
 
             ' An empty label defaults to today so DateValue below has a date to parse.
             If lblAfterDate.Text = "" Then
-                lblAfterDate.Text = LibLorbetoWin.Globals.modGlobals.cDateSubs.ShortFormatDate(Now)
+                lblAfterDate.Text = LibSpacejockWin.Globals.modGlobals.cDateSubs.ShortFormatDate(Now)
             End If
 
-            dateResult = LibLorbetoWin.Globals.modGlobals.cGetDate.GetDate("Enter date", DateValue(lblAfterDate.Text))
+            dateResult = LibSpacejockWin.Globals.modGlobals.cGetDate.GetDate("Enter date", DateValue(lblAfterDate.Text))
 
             ' A result whose OLE date rounds to 0 (Date.MinValue or 30 Dec 1899) is taken as no
             ' date picked, and the label keeps its old value.
             If CLng(dateResult.ToOADate) <> 0 Then
-                lblAfterDate.Text = LibLorbetoWin.Globals.modGlobals.cDateSubs.ShortFormatDate(dateResult)
+                lblAfterDate.Text = LibSpacejockWin.Globals.modGlobals.cDateSubs.ShortFormatDate(dateResult)
             End If
 
         Catch ex As Exception
-            LibLorbetoWin.Globals.modGlobals.cLog.AddAction(ex, System.Reflection.MethodBase.GetCurrentMethod())
+            LibSpacejockWin.Globals.modGlobals.cLog.AddAction(ex, System.Reflection.MethodBase.GetCurrentMethod())
         End Try
     End Sub
 
@@ -169,7 +169,7 @@ Partial Friend Class frmMain
             End If
 
         Catch ex As Exception
-            LibLorbetoWin.Globals.modGlobals.cLog.AddAction(ex, System.Reflection.MethodBase.GetCurrentMethod())
+            LibSpacejockWin.Globals.modGlobals.cLog.AddAction(ex, System.Reflection.MethodBase.GetCurrentMethod())
         End Try
     End Sub
 
@@ -255,7 +255,7 @@ Partial Friend Class frmMain
 
             If CountDone Then
 
-                dSecondsPassed = Timer - StartTime
+                dSecondsPassed = DateAndTime.Timer - StartTime
 
                 If dSecondsPassed < 2 Then intFileSpeed = 0
 
@@ -286,7 +286,7 @@ Partial Friend Class frmMain
                             tssSpace.ForeColor = Color.Red
                         End If
                     Catch ex As Exception
-                        LibLorbetoWin.Globals.modGlobals.cLog.AddAction(ex, System.Reflection.MethodBase.GetCurrentMethod())
+                        LibSpacejockWin.Globals.modGlobals.cLog.AddAction(ex, System.Reflection.MethodBase.GetCurrentMethod())
                     End Try
 
                 End If
@@ -345,7 +345,7 @@ Partial Friend Class frmMain
 
                         End If
                     Catch ex As Exception
-                        LibLorbetoWin.Globals.modGlobals.cLog.AddAction(ex, System.Reflection.MethodBase.GetCurrentMethod())
+                        LibSpacejockWin.Globals.modGlobals.cLog.AddAction(ex, System.Reflection.MethodBase.GetCurrentMethod())
                     End Try
                 End If
 
@@ -356,7 +356,7 @@ Partial Friend Class frmMain
                 ' Maximum is SetToMax of the cache limit and the current use, plus 1. Value is set
                 ' only inside Minimum..Maximum, because ProgressBar throws on a value outside that
                 ' range.
-                PBCacheMem.Maximum = LibLorbetoWin.Globals.modGlobals.cMath.SetToMax(cCopyFolder.ReadMaxCacheMB, cCopyFolder.ReadCacheUseMB) + 1
+                PBCacheMem.Maximum = LibSpacejockWin.Globals.modGlobals.cMath.SetToMax(cCopyFolder.ReadMaxCacheMB, cCopyFolder.ReadCacheUseMB) + 1
                 If cCopyFolder.ReadCacheUseMB >= PBCacheMem.Minimum And cCopyFolder.ReadCacheUseMB <= PBCacheMem.Maximum Then
                     PBCacheMem.Value = cCopyFolder.ReadCacheUseMB
                 End If
@@ -383,10 +383,10 @@ Partial Friend Class frmMain
             End If
 
             StatusStrip1.ResumeLayout()
-            LibLorbetoWin.Globals.modGlobals.cDelay.RegularDoEvents()
+            LibSpacejockWin.Globals.modGlobals.cDelay.RegularDoEvents()
 
         Catch ex As Exception
-            LibLorbetoWin.Globals.modGlobals.cLog.AddAction(ex, System.Reflection.MethodBase.GetCurrentMethod())
+            LibSpacejockWin.Globals.modGlobals.cLog.AddAction(ex, System.Reflection.MethodBase.GetCurrentMethod())
         End Try
 
     End Sub
@@ -445,10 +445,10 @@ Partial Friend Class frmMain
 
         Try
 
-            LibLorbetoWin.Globals.modGlobals.cDelay.RegularDoEvents()
+            LibSpacejockWin.Globals.modGlobals.cDelay.RegularDoEvents()
 
         Catch ex As Exception
-            LibLorbetoWin.Globals.modGlobals.cLog.AddAction(ex, System.Reflection.MethodBase.GetCurrentMethod())
+            LibSpacejockWin.Globals.modGlobals.cLog.AddAction(ex, System.Reflection.MethodBase.GetCurrentMethod())
         End Try
 
     End Sub
@@ -470,7 +470,7 @@ Partial Friend Class frmMain
         Try
 
             tsbCount.Text = "Counting source files"
-            LibLorbetoWin.Globals.modGlobals.cDelay.DoEventsForced()
+            LibSpacejockWin.Globals.modGlobals.cDelay.DoEventsForced()
 
             cmdDoCount.Enabled = False
 
@@ -486,7 +486,7 @@ Partial Friend Class frmMain
             End If
 
         Catch ex As Exception
-            LibLorbetoWin.Globals.modGlobals.cLog.AddAction(Err.Description, _
+            LibSpacejockWin.Globals.modGlobals.cLog.AddAction(Err.Description, _
                               System.Reflection.MethodInfo.GetCurrentMethod())
         End Try
 
@@ -508,7 +508,7 @@ Partial Friend Class frmMain
             CountRunning = False
 
         Catch ex As Exception
-            LibLorbetoWin.Globals.modGlobals.cLog.AddAction(ex, System.Reflection.MethodBase.GetCurrentMethod())
+            LibSpacejockWin.Globals.modGlobals.cLog.AddAction(ex, System.Reflection.MethodBase.GetCurrentMethod())
         End Try
     End Sub
 
@@ -561,17 +561,17 @@ Partial Friend Class frmMain
 
                 For Each parsedsource In cJob.ParsedSources
 
-                    If LibLorbetoWin.Globals.modGlobals.cText.StringsEqual(parsedsource, cJob.ParsedDest(parsedsource)) Then
+                    If LibSpacejockWin.Globals.modGlobals.cText.StringsEqual(parsedsource, cJob.ParsedDest(parsedsource)) Then
                         strErrorText = "Source and destination folders are the same."
                         bolError = True
                     End If
 
-                    If LibLorbetoWin.Globals.modGlobals.cText.StringContains(parsedsource, cJob.ParsedDest(parsedsource)) Then
+                    If LibSpacejockWin.Globals.modGlobals.cText.StringContains(parsedsource, cJob.ParsedDest(parsedsource)) Then
                         strErrorText = "Destination folder is contained within the source folder."
                         bolError = True
                     End If
 
-                    If LibLorbetoWin.Globals.modGlobals.cText.StringContains(cJob.ParsedDest(parsedsource), parsedsource) Then
+                    If LibSpacejockWin.Globals.modGlobals.cText.StringContains(cJob.ParsedDest(parsedsource), parsedsource) Then
                         strErrorText = "Source folder is contained within the destination folder."
                         bolError = True
                     End If
@@ -601,17 +601,17 @@ Partial Friend Class frmMain
                 cmdGo.Text = "Stop"
                 cmdDoCount.Enabled = True
                 tsbCopy.Text = "Beginning copy process"
-                LibLorbetoWin.Globals.modGlobals.cDelay.DoEvents()
+                LibSpacejockWin.Globals.modGlobals.cDelay.DoEvents()
 
                 ClearInfo()
 
-                LibLorbetoWin.cSubs.BusyBGmouse()
+                LibSpacejockWin.cSubs.BusyBGmouse()
 
                 ' New instances each run, so the WithEvents handlers attach to this run's objects.
                 cCleanup = New clsCleanup()
-                cCopyFolder = New LibLorbetoWin.SJCopy.clsXcopy()
+                cCopyFolder = New LibSpacejockWin.SJCopy.clsXcopy()
 
-                StartTime = Timer
+                StartTime = DateAndTime.Timer
 
                 TimerShowInfo.Enabled = True
                 TimerShowInfo.Interval = 250
@@ -637,7 +637,7 @@ Partial Friend Class frmMain
             End If
 
         Catch ex As Exception
-            LibLorbetoWin.Globals.modGlobals.cLog.AddAction(ex, System.Reflection.MethodBase.GetCurrentMethod())
+            LibSpacejockWin.Globals.modGlobals.cLog.AddAction(ex, System.Reflection.MethodBase.GetCurrentMethod())
         End Try
 
     End Sub

@@ -1,7 +1,7 @@
 Imports System.IO
-Imports LibLorbeto.SJFile
-Imports LibLorbetoWin
-Imports LibLorbetoWin.Globals.modGlobals
+Imports LibSpacejock.SJFile
+Imports LibSpacejockWin
+Imports LibSpacejockWin.Globals.modGlobals
 
 Partial Class frmMain
     Inherits System.Windows.Forms.Form
@@ -421,7 +421,7 @@ Partial Class frmMain
             If CopyRunning Then
                 ' The elapsed time is split into whole minutes and seconds. For example, 125
                 ' seconds gives "2m 5s".
-                totalseconds = CInt(Fix(Timer - StartTime))
+                totalseconds = CInt(Fix(DateAndTime.Timer - StartTime))
                 Minutes = totalseconds \ 60
                 Seconds = totalseconds - Minutes * 60
 
