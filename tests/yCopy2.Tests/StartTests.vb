@@ -1,0 +1,11 @@
+Public Class StartTests
+    <Fact>
+    Public Sub CommandLineWithMissingSourceEndsAndLogsTheCommand()
+        Using R As New Run
+            Dim Dest As String = R.Make("dest/")
+            R.Start("""" & R.Home & "/no such folder"" " & Dest)
+            Assert.Empty(Directory.GetFileSystemEntries(Dest))
+            Assert.Contains("Command String: """ & R.Home & "/no such folder"" " & Dest, R.Log())
+        End Using
+    End Sub
+End Class
