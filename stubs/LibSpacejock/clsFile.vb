@@ -36,7 +36,7 @@ Namespace LibSpacejockWin
                 Dim Root As String = AddSlashIfMissing(d.Name)
                 If AddSlashIfMissing(Full).StartsWith(Root) AndAlso Root.Length > Best.Length Then Best = Root
             Next
-            Return Best.TrimEnd(Path.DirectorySeparatorChar)
+            Return If(Best.Length > 1, Best.TrimEnd(Path.DirectorySeparatorChar), Best)
         End Function
 
         ''' <summary>Free space in KB of the volume named by DriveOnly & ":\"; 0 when it can't be read.</summary>

@@ -116,6 +116,10 @@ Namespace LibSpacejockWin.SJCopy
             If mReader Is Nothing Then Return
             mReader.Join()
             mWriter.Join()
+            SyncLock mLock
+                mQueue.Clear()
+                mCacheBytes = 0
+            End SyncLock
             If ClaimEnd() Then
                 RaiseEvent CopyStopped()
                 Post(Sub() RaiseEvent FinishedCopy())
@@ -204,10 +208,15 @@ Namespace LibSpacejockWin.SJCopy
         Private Function NeedsCopy(Info As FileInfo, Dest As String) As Boolean
             If mJob.Differential AndAlso mJob.DifferentialPrimaryFolder.Trim() <> "" Then
                 Dim Primary As String = clsJob.AddSlash(mJob.DifferentialPrimaryFolder.Trim()) & Dest.Substring(clsJob.AddSlash(mJob.DestFolder).Length)
-                If File.Exists(Primary) AndAlso Not (mJob.OnlyCopyNewer AndAlso Info.LastWriteTime > File.GetLastWriteTime(Primary)) Then Return False
+                If File.Exists(Primary) AndAlso Not (mJob.OnlyCopyNewer AndAlso IsNewer(Info, Primary)) Then Return False
             End If
-            If mJob.OnlyCopyNewer AndAlso File.Exists(Dest) Then Return Info.LastWriteTime > File.GetLastWriteTime(Dest)
+            If mJob.OnlyCopyNewer AndAlso File.Exists(Dest) Then Return IsNewer(Info, Dest)
             Return True
+        End Function
+
+        ''' <summary>Newer by more than the two seconds that some file systems round a time to.</summary>
+        Private Shared Function IsNewer(Info As FileInfo, Copy As String) As Boolean
+            Return (Info.LastWriteTime - File.GetLastWriteTime(Copy)).TotalSeconds > 2
         End Function
 
         Private Sub CopyOne(Info As FileInfo, Dest As String)
