@@ -18,11 +18,12 @@ Partial Friend Class frmMain
                               ByVal eventSender As System.Object,
                               ByVal eventArgs As System.EventArgs
                             ) Handles chkDifferential.CheckStateChanged,
-           chkNewerThan.CheckStateChanged,
+           chkNewerThan.CheckStateChanged, chkNewerThan.CheckedChanged,
            chkExcludeFolderInFile.CheckStateChanged,
            chkExcludeFolders.CheckStateChanged,
            chkExcludeFiles.CheckStateChanged
         Try
+            If eventSender IsNot chkNewerThan Then Exit Sub
             If chkNewerThan.Checked Then
                 lblAfterDate.Visible = True
                 lblAfterDate.Text = CStr(Now.Date)

@@ -50,12 +50,12 @@ Partial Class frmMain
                 If sPos > 0 Then
                     ' The value starts 16 characters after the option, the length of
                     ' "-EXCLUDEFOLDERS=". A quoted value runs to the next quote; an unquoted one
-                    ' runs to the character before the next space.
+                    ' runs to the character before the next space or the line's end.
                     If Mid(CommandString, sPos + 16, 1) = """" Then
                         ' Quoted file
                         SPosEnd = InStr(sPos + 17, CommandString, """")
                     Else
-                        SPosEnd = InStr(sPos, CommandString, " ") - 1
+                        SPosEnd = InStr(sPos, CommandString & " ", " ") - 1
                     End If
                     Dim strExcludeFile As String
                     strExcludeFile = Mid(CommandString, sPos + 16, SPosEnd - (sPos + 16) + 1)
@@ -90,7 +90,7 @@ Partial Class frmMain
                         ' Quoted file
                         SPosEnd = InStr(sPos + 22, CommandString, """")
                     Else
-                        SPosEnd = InStr(sPos, CommandString, " ") - 1
+                        SPosEnd = InStr(sPos, CommandString & " ", " ") - 1
                     End If
                     Dim strDiffPrimary As String
                     strDiffPrimary = Mid(CommandString, sPos + 21, SPosEnd - (sPos + 21) + 1)
@@ -114,10 +114,10 @@ Partial Class frmMain
             Dim AfterPos = InStr(1, CommandString, "-AFTER=", vbTextCompare)
             If AfterPos > 0 Then
                 Dim AfterEnd As Integer
-                AfterEnd = InStr(AfterPos, CommandString, " ") - 1
+                AfterEnd = InStr(AfterPos, CommandString & " ", " ") - 1
                 Dim strAfterDate As String
                 ' The offset 7 is the length of "-AFTER=". The date text ends before the next
-                ' space, so it can't be quoted and can't contain spaces.
+                ' space or at the line's end, so it can't be quoted and can't contain spaces.
                 strAfterDate = Mid(CommandString, AfterPos + 7, AfterEnd - (AfterPos + 7) + 1)
                 chkNewerThan.Checked = True
                 lblAfterDate.Text = cDateSubs.ShortFormatDate(strAfterDate)

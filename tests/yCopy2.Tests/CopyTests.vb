@@ -17,8 +17,8 @@ Public Class CopyTests
             R.Make("primary/job src/inprimary.txt")
             R.Make("dest/job src/stale.txt")
             Dim Excludes As String = R.Make("excludes.lst", "excluded")
-            R.Start("""" & Source & """ " & R.Home & "/dest -SYNC -EXCLUDEFOLDERS=" & Excludes &
-                    " -DIFFERENTIALPRIMARY=" & R.Home & "/primary -IGNORE-NOBACKUP -EXT=*.txt")
+            R.Start("""" & Source & """ " & R.Home & "/dest -SYNC -IGNORE-NOBACKUP -EXT=*.txt -EXCLUDEFOLDERS=" & Excludes &
+                    " -DIFFERENTIALPRIMARY=" & R.Home & "/primary")
             Dim Copied As String = Path.Combine(R.Home, "dest", "job src")
             Dim Found = Directory.GetFiles(Copied, "*", SearchOption.AllDirectories).Select(Function(f) f.Substring(Copied.Length + 1)).OrderBy(Function(f) f)
             Assert.Equal({"a.txt", "big.txt", "nobak/d.txt", "sub/b.txt"}, Found)
