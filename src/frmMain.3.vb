@@ -23,6 +23,7 @@ Partial Friend Class frmMain
             If Running Then
                 e.Cancel = True
                 Me.Hide()
+                Hidden = True
 
             End If
 

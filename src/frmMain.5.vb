@@ -200,6 +200,8 @@ Partial Class frmMain
 			' saved here first.
 			Call LibSpacejockWin.Globals.modGlobals.cSettings.SaveSettings(SETTINGS_FILE)
 			Call Me.Hide()
+			' A tray icon still shown can keep Mono from ending the process.
+			Me.NotifyIcon1.Visible = False
 		Catch ex As Exception
 		End Try
 
