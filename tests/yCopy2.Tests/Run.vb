@@ -30,13 +30,18 @@ Friend Class Run
     ''' <summary>Runs yCopy2.exe with Arguments and asserts that it ends by itself.</summary>
     Public Sub Start(Arguments As String)
         Dim Exe As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "yCopy2.exe")
-        Dim Info As New ProcessStartInfo("mono", """" & Exe & """ " & Arguments) With {.UseShellExecute = False, .WorkingDirectory = Home}
+        Dim Info As New ProcessStartInfo("mono", """" & Exe & """ " & Arguments) With {.UseShellExecute = False, .WorkingDirectory = Home,
+            .RedirectStandardOutput = True, .RedirectStandardError = True}
         Info.EnvironmentVariables("HOME") = Home
         Info.EnvironmentVariables.Remove("XDG_CONFIG_HOME")
         Using P As Process = Process.Start(Info)
+            Dim Output = P.StandardOutput.ReadToEndAsync()
+            Dim Errors = P.StandardError.ReadToEndAsync()
             Dim Ended As Boolean = P.WaitForExit(60000)
             If Not Ended Then P.Kill()
             Assert.True(Ended, "yCopy2 did not end by itself")
+            P.WaitForExit()
+            Console.WriteLine("yCopy2 " & Arguments & " ended with " & P.ExitCode & ": " & Output.Result & Errors.Result)
         End Using
     End Sub
 
