@@ -1,3 +1,5 @@
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>Starts the built yCopy2.exe under mono as its user does, in a temporary HOME.</summary>
 Friend Class Run
     Implements IDisposable
