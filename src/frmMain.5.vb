@@ -124,6 +124,7 @@ Partial Class frmMain
 			End If
 
 			Me.chkSync.Checked = cJob.Sync
+			Me.chkCountSource.Checked = cJob.DoCount
 		Catch ex As Exception
 			LibSpacejockWin.Globals.modGlobals.cLog.AddAction(ex, System.Reflection.MethodBase.GetCurrentMethod())
 		End Try
