@@ -5,6 +5,7 @@ Imports System.Xml.Linq
 
 Namespace LibSpacejockWin.SJCopy
     Public Class clsJob
+        Private Shared ReadOnly Files As New clsFile
         Private mSourceRaw As String = ""
         Private ReadOnly mSources As New List(Of String)
         Private mDest As String = ""
@@ -91,8 +92,7 @@ Namespace LibSpacejockWin.SJCopy
         End Function
 
         Friend Shared Function AddSlash(Folder As String) As String
-            If Folder = "" OrElse Folder.EndsWith(Path.DirectorySeparatorChar) Then Return Folder
-            Return Folder & Path.DirectorySeparatorChar
+            Return Files.AddSlashIfMissing(Folder)
         End Function
 
         ''' <summary>True where the folder holds NoBackup.ycp, in any case.</summary>
