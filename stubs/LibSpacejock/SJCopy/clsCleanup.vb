@@ -98,7 +98,7 @@ Namespace LibSpacejockWin.SJCopy
             For Each DestFolder As String In Directory.GetDirectories(Dest)
                 If mStop Then Return
                 Dim SourceFolder As String = Source & Path.GetFileName(DestFolder) & Path.DirectorySeparatorChar
-                If Not Directory.Exists(SourceFolder) OrElse (Not mJob.IgnoreNoBackupYCP AndAlso clsJob.HasNoBackup(SourceFolder)) Then
+                If Not Directory.Exists(SourceFolder) OrElse (Not mJob.IgnoreNoBackupYCP AndAlso clsJob.HasNoBackup(Directory.GetFiles(SourceFolder))) Then
                     Try
                         DeleteTree(DestFolder)
                     Catch ex As Exception

@@ -95,9 +95,9 @@ Namespace LibSpacejockWin.SJCopy
             Return Files.AddSlashIfMissing(Folder)
         End Function
 
-        ''' <summary>True where the folder holds NoBackup.ycp, in any case.</summary>
-        Friend Shared Function HasNoBackup(Folder As String) As Boolean
-            Return Directory.GetFiles(Folder).Any(Function(f) String.Equals(Path.GetFileName(f), "NoBackup.ycp", StringComparison.OrdinalIgnoreCase))
+        ''' <summary>True where a folder's files include NoBackup.ycp, in any case.</summary>
+        Friend Shared Function HasNoBackup(Files As String()) As Boolean
+            Return Files.Any(Function(f) String.Equals(Path.GetFileName(f), "NoBackup.ycp", StringComparison.OrdinalIgnoreCase))
         End Function
 
         ''' <summary>Builds the excluded folders from ExcludeFoldersString (full paths or names, regex

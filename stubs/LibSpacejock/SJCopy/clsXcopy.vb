@@ -168,9 +168,7 @@ Namespace LibSpacejockWin.SJCopy
         End Sub
 
         Private Sub ScanFolder(Folder As String, Dest As String)
-            If Not mJob.IgnoreNoBackupYCP AndAlso clsJob.HasNoBackup(Folder) Then Return
             If mJob.IsExcludedFolder(Folder) Then Return
-            RaiseEvent DoingFolder(Folder)
             Dim Files, Folders As String()
             Try
                 Files = Directory.GetFiles(Folder)
@@ -179,6 +177,8 @@ Namespace LibSpacejockWin.SJCopy
                 ReportError("Could not read folder " & Folder, ex)
                 Return
             End Try
+            If Not mJob.IgnoreNoBackupYCP AndAlso clsJob.HasNoBackup(Files) Then Return
+            RaiseEvent DoingFolder(Folder)
             Array.Sort(Files)
             Array.Sort(Folders)
             For Each Source As String In Files
