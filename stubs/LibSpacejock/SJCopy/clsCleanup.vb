@@ -51,12 +51,8 @@ Namespace LibSpacejockWin.SJCopy
             If mThread IsNot Nothing Then mThread.Join()
         End Sub
 
-        Private Sub Post(Action As Action)
-            If mContext Is Nothing Then Action() Else mContext.Post(Sub(State) Action(), Nothing)
-        End Sub
-
         Private Sub ReportError(Text As String)
-            Post(Sub() RaiseEvent ErrorRpt(Text))
+            PostTo(mContext, Sub() RaiseEvent ErrorRpt(Text))
         End Sub
 
         Private Sub Run()
@@ -70,13 +66,11 @@ Namespace LibSpacejockWin.SJCopy
             Catch ex As Exception
                 ReportError("Cleanup failed: " & ex.Message)
             End Try
-            Post(Sub() RaiseEvent Finished())
+            PostTo(mContext, Sub() RaiseEvent Finished())
         End Sub
 
         Private Sub WaitWhilePaused()
-            Do While mPaused AndAlso Not mStop
-                Thread.Sleep(100)
-            Loop
+            WaitWhile(Function() mPaused AndAlso Not mStop)
         End Sub
 
         Private Sub Clean(Source As String, Dest As String)

@@ -122,7 +122,7 @@ Namespace LibSpacejockWin.SJCopy
             End SyncLock
             If ClaimEnd() Then
                 RaiseEvent CopyStopped()
-                Post(Sub() RaiseEvent FinishedCopy())
+                PostTo(mContext, Sub() RaiseEvent FinishedCopy())
             End If
         End Sub
 
@@ -134,20 +134,13 @@ Namespace LibSpacejockWin.SJCopy
             End SyncLock
         End Function
 
-        ''' <summary>Raises an event on the thread that started the copy.</summary>
-        Private Sub Post(Action As Action)
-            If mContext Is Nothing Then Action() Else mContext.Post(Sub(State) Action(), Nothing)
-        End Sub
-
         Private Sub ReportError(Text As String, Ex As Exception)
             cLog.AddAction(Text & ": " & Ex.Message)
-            Post(Sub() RaiseEvent ErrorRpt(Text, Ex))
+            PostTo(mContext, Sub() RaiseEvent ErrorRpt(Text, Ex))
         End Sub
 
         Private Sub WaitWhilePaused()
-            Do While mPaused AndAlso Not mStop
-                Thread.Sleep(100)
-            Loop
+            WaitWhile(Function() mPaused AndAlso Not mStop)
         End Sub
 
         Private Sub ReadAll()
@@ -308,8 +301,8 @@ Namespace LibSpacejockWin.SJCopy
             End Try
             mReader.Join()
             If mStop OrElse Not ClaimEnd() Then Return
-            If mFailed Then Post(Sub() RaiseEvent CopyStopped())
-            Post(Sub() RaiseEvent FinishedCopy())
+            If mFailed Then PostTo(mContext, Sub() RaiseEvent CopyStopped())
+            PostTo(mContext, Sub() RaiseEvent FinishedCopy())
         End Sub
     End Class
 End Namespace
