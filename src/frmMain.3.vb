@@ -153,11 +153,12 @@ Partial Friend Class frmMain
 
         Try
 
-            ' StopRunning ends the display even while the count, copy or cleanup flags are still
-            ' set.
+            ' StopRunning skips the display; the tick comes back while the count, copy or cleanup
+            ' flags are still set.
             If StopRunning Then
 
                 AllFinished()
+                If Running Then TimerShowInfo.Start()
 
             ElseIf (CountRunning = False And CopyRunning = False And CleanupRunning = False) Then
 

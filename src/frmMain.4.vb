@@ -239,6 +239,7 @@ Partial Class frmMain
                     StopEverything()
                     cDelay.Delay(2)
                     TimerShowInfo.Stop()
+                    AllFinished()
                 Loop While Running
             End If
 
