@@ -18,7 +18,7 @@ Partial Friend Class frmMain
                               ByVal eventSender As System.Object,
                               ByVal eventArgs As System.EventArgs
                             ) Handles chkDifferential.CheckStateChanged,
-           chkNewerThan.CheckStateChanged, chkNewerThan.CheckedChanged,
+           chkNewerThan.CheckedChanged,
            chkExcludeFolderInFile.CheckStateChanged,
            chkExcludeFolders.CheckStateChanged,
            chkExcludeFiles.CheckStateChanged
