@@ -180,6 +180,7 @@ Partial Friend Class frmMain
         Dim dSecondsPassed As Double
         Dim dFilesPerSec As Double
         Dim dTimeLeft As Double
+        Dim strTimeLeft As String = ""
         ' Keeps the last time-left estimate between ticks for the blend below; it is reset during
         ' the first 2 seconds so a new run does not blend with the last one.
         Static intFileSpeed As Integer
@@ -331,9 +332,9 @@ Partial Friend Class frmMain
                                 ' seconds it is given in whole minutes.
                                 If dFilesPerSec > 0.05 Then
                                     If dTimeLeft > 120 Then
-                                        Dim aa = "Approx " & Fix(dTimeLeft / 60) & " minutes remaining."
+                                        strTimeLeft = ". Approx " & Fix(dTimeLeft / 60) & " minutes remaining."
                                     Else
-                                        Dim aa = "Approx " & Fix(dTimeLeft) & " seconds remaining."
+                                        strTimeLeft = ". Approx " & Fix(dTimeLeft) & " seconds remaining."
                                     End If
                                 End If
 
@@ -343,7 +344,7 @@ Partial Friend Class frmMain
 
                             SetupProgress(pbOverallCopy, 1, TotalFileCount) ' Min is 1, as can't have 0 - untrue.
                             UpdateProgress(pbOverallCopy, cCopyFolder.FilesProcessed)
-                            tsbCopy.Text = cCopyFolder.FilesProcessed & " of " & TotalFileCount & " files done"
+                            tsbCopy.Text = cCopyFolder.FilesProcessed & " of " & TotalFileCount & " files done" & strTimeLeft
 
                         End If
                     Catch ex As Exception
@@ -544,6 +545,11 @@ Partial Friend Class frmMain
                     MsgBox(strErrorText)
                 Else
                     AddErrorItem("Startup", strErrorText)
+                    If ExitAfterRun Then
+                        Me.Hide()
+                        Application.DoEvents()
+                        End
+                    End If
                 End If
                 Exit Sub
             End If

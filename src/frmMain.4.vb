@@ -492,8 +492,8 @@ Partial Class frmMain
 
     Private Sub UpdateProgress(ByRef PB As ProgressBar, Current As Integer)
         Try
-            If PB.Value > PB.Maximum Then
-                PB.Maximum = PB.Value
+            If Current > PB.Maximum Then
+                PB.Maximum = Current
             End If
             PB.Value = Current
         Catch ex As Exception

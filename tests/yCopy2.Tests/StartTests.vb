@@ -8,4 +8,12 @@ Public Class StartTests
             Assert.Contains("Command String: """ & R.Home & "/no such folder"" " & Dest, R.Log())
         End Using
     End Sub
+
+    <Fact>
+    Public Sub JobFileWithBlankDestinationEnds()
+        Using R As New Run
+            R.Make("src/a.txt")
+            R.Start(R.Make("blank.yCopy2", "<yCopy2Job><Source>" & R.Home & "/src</Source><DestFolder></DestFolder></yCopy2Job>"))
+        End Using
+    End Sub
 End Class
