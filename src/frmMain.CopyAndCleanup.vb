@@ -89,7 +89,7 @@ Partial Friend Class frmMain
     End Sub
     Private Sub AddToStatusAndList(ByVal Listindex As eListIndex, ByVal StringToAdd As String)
         Try
-            UpdateStatus(CInt(Listindex), StringToAdd)
+            UpdateStatus(Listindex, StringToAdd)
             ' Layout is suspended so the status strip relays out once, not once per label change.
             StatusStrip1.SuspendLayout()
             Select Case Listindex

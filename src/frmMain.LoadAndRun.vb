@@ -397,19 +397,19 @@ Partial Friend Class frmMain
 #Region "Update copy or count progress"
 
     ''' <summary>
-    ''' Index map: 0 count label, 1 clean, 2 copying, 3 errors. Any other index is ignored.
+    ''' Any index outside eListIndex is ignored.
     ''' </summary>
     Private Sub UpdateStatus(ByVal LabelIndex As Integer, ByVal StatusText As String)
 
         ' Called by copy and count - to (hopefully) stop threading problems
         Select Case LabelIndex
-            Case 3 ' Error
+            Case eListIndex.iErrors
                 SWerrors.Print(StatusText)
-            Case 1 ' Clean
+            Case eListIndex.iClean
                 SWClean.Print(StatusText)
-            Case 2 ' Copying
+            Case eListIndex.iCopy
                 SWCopying.Print(StatusText)
-            Case 0 ' Folder count
+            Case eListIndex.iCount ' Folder count
                 lblCountProgress.Text = StatusText
         End Select
 
