@@ -137,12 +137,12 @@ Partial Class frmMain
             ' this option.
             CommandString = Replace(CommandString, "-EXT=", "EXT=", , , vbTextCompare)
             If InStr(1, CommandString, "EXT=", vbTextCompare) > 0 Then
-                Dim strBefore As String
-                strBefore = Mid$(CommandString, InStr(1, CommandString, "EXT=", vbTextCompare) + 4)
+                Dim strExtensions As String
+                strExtensions = Mid$(CommandString, InStr(1, CommandString, "EXT=", vbTextCompare) + 4)
                 ' The extension list ends at the first space after "EXT=".
-                If InStr(strBefore, " ") > 0 Then strBefore = Strings.Left(strBefore, InStr(strBefore, " ", ) - 1)
-                CommandString = Trim(Replace(CommandString, "EXT=" & strBefore, "", , , vbBinaryCompare))
-                txtExtensions.Text = Trim(strBefore)
+                If InStr(strExtensions, " ") > 0 Then strExtensions = Strings.Left(strExtensions, InStr(strExtensions, " ", ) - 1)
+                CommandString = Trim(Replace(CommandString, "EXT=" & strExtensions, "", , , vbBinaryCompare))
+                txtExtensions.Text = Trim(strExtensions)
                 chkIncludeExt.Checked = True
             Else
                 txtExtensions.Text = ""

@@ -178,12 +178,12 @@ Partial Friend Class frmMain
     Private Sub ShowInfo()
 
         Dim dSecondsPassed As Double
-        Dim dFilesPerSec As Double
+        Dim dFractionDone As Double
         Dim dTimeLeft As Double
         Dim strTimeLeft As String = ""
         ' Keeps the last time-left estimate between ticks for the blend below; it is reset during
         ' the first 2 seconds so a new run does not blend with the last one.
-        Static intFileSpeed As Integer
+        Static intLastTimeLeft As Integer
         Dim strADrive As String
         Dim decFreeSpace As Decimal
         Dim iLoop1 As Integer
@@ -260,7 +260,7 @@ Partial Friend Class frmMain
 
                 dSecondsPassed = DateAndTime.Timer - StartTime
 
-                If dSecondsPassed < 2 Then intFileSpeed = 0
+                If dSecondsPassed < 2 Then intLastTimeLeft = 0
 
                 ' A "\\" anywhere in the destination gives no free space reading. A ".\" uses the
                 ' drive of the current directory.
@@ -305,32 +305,32 @@ Partial Friend Class frmMain
                             If cCopyFolder.FilesProcessed > 0 Then
                                 ' Holds the fraction of files done, from 0 to 1, e.g. 250 of 1,000
                                 ' gives 0.25.
-                                dFilesPerSec = cCopyFolder.FilesProcessed / TotalFileCount
+                                dFractionDone = cCopyFolder.FilesProcessed / TotalFileCount
                             Else
-                                dFilesPerSec = 0
+                                dFractionDone = 0
                             End If
 
                             ' If copying started: calculate average files copied per second, and estimate time remaining. Take average of two results
-                            If dFilesPerSec > 0.01 Then
+                            If dFractionDone > 0.01 Then
                                 ' Time left is elapsed time scaled by the fraction still to do,
                                 ' e.g. 60 seconds at 0.25 done gives 60 / 0.25 - 60 = 180 seconds.
-                                dTimeLeft = dSecondsPassed / dFilesPerSec - dSecondsPassed
+                                dTimeLeft = dSecondsPassed / dFractionDone - dSecondsPassed
 
-                                If intFileSpeed > 0 Then
+                                If intLastTimeLeft > 0 Then
                                     ' Blends the new estimate with the previous one at 1 to 3 to
                                     ' damp jumps, e.g. new 180 and previous 200 give (180 + 600) /
                                     ' 4 = 195.
-                                    dTimeLeft = (dTimeLeft + (3 * intFileSpeed)) / 4 ' Average of estimate and last
+                                    dTimeLeft = (dTimeLeft + (3 * intLastTimeLeft)) / 4 ' Average of estimate and last
                                 End If
 
                                 If dTimeLeft < 1 Then dTimeLeft = 1
-                                ' intFileSpeed is an Integer, so the stored estimate is rounded to
+                                ' intLastTimeLeft is an Integer, so the stored estimate is rounded to
                                 ' whole seconds, and it is never below 1.
-                                intFileSpeed = dTimeLeft
+                                intLastTimeLeft = dTimeLeft
 
                                 ' Time left is computed but not shown before 5% is done. Above 120
                                 ' seconds it is given in whole minutes.
-                                If dFilesPerSec > 0.05 Then
+                                If dFractionDone > 0.05 Then
                                     If dTimeLeft > 120 Then
                                         strTimeLeft = ". Approx " & Fix(dTimeLeft / 60) & " minutes remaining."
                                     Else
