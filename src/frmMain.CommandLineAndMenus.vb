@@ -429,10 +429,10 @@ Partial Class frmMain
                 If cJob.Sync = True Then
                     ' In sync mode the summary also includes the file and folder counts from the
                     ' cleanup.
-                    mesg = "Copy complete in " & CStr(Minutes) & "m " & CStr(Seconds) & "s. " & "Files copied: " & cCopyFolder.ReadTotalFilesCopied() & ". Files erased: " & cCleanup.ReadProcessedFileCount & ". Folders erased: " & cCleanup.ReadProcessedFolderCount
+                    mesg = "Copy complete in " & Minutes & "m " & Seconds & "s. " & "Files copied: " & cCopyFolder.ReadTotalFilesCopied() & ". Files erased: " & cCleanup.ReadProcessedFileCount & ". Folders erased: " & cCleanup.ReadProcessedFolderCount
                     AddToStatusAndList(eListIndex.iCopy, mesg)
                 Else
-                    mesg = "Copy complete in " & CStr(Minutes) & "m " & CStr(Seconds) & "s. " & "Files copied: " & cCopyFolder.ReadTotalFilesCopied()
+                    mesg = "Copy complete in " & Minutes & "m " & Seconds & "s. " & "Files copied: " & cCopyFolder.ReadTotalFilesCopied()
                     AddToStatusAndList(eListIndex.iCopy, mesg)
                 End If
                 CopyRunning = False
@@ -556,7 +556,7 @@ Partial Class frmMain
         ' Save the job to a file
         Dim Filename As String
         Try
-            Filename = cFileSel.GetOutputFilename("Enter a filename for your job", cSettings.sGet("LastJobPath", cSpecialFolders.MyDocsFolder), CStr(CurrentJobFile), "*.yCopy2")
+            Filename = cFileSel.GetOutputFilename("Enter a filename for your job", cSettings.sGet("LastJobPath", cSpecialFolders.MyDocsFolder), CurrentJobFile, "*.yCopy2")
             If Filename <> "" Then
                 ' The form is copied into cJob first, so the saved XML matches what is on screen.
                 FormToData()

@@ -111,8 +111,8 @@ Partial Friend Class frmMain
             If cCleanup.CleanupSuccessful Then
                 ' Timer is in seconds and Fix truncates, so 125.7 seconds since StartTime shows as
                 ' 125.
-                AddToStatusAndList(eListIndex.iClean, "Cleanup complete in " & CStr(Fix(DateAndTime.Timer - StartTime)) & " seconds.")
-                strCleanProgress = "Cleanup complete in " & CStr(Fix(DateAndTime.Timer - StartTime)) & " seconds."
+                AddToStatusAndList(eListIndex.iClean, "Cleanup complete in " & Fix(DateAndTime.Timer - StartTime) & " seconds.")
+                strCleanProgress = "Cleanup complete in " & Fix(DateAndTime.Timer - StartTime) & " seconds."
             Else
                 AddToStatusAndList(eListIndex.iClean, "Cleanup failed.")
                 strCleanProgress = "Cleanup failed"

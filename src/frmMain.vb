@@ -99,11 +99,7 @@ Partial Friend Class frmMain
 	Dim WithEvents cCopyFolder As SJCopy.clsXcopy
 	Dim WithEvents cCleanup As clsCleanup
 	Dim WithEvents cCounter As clsCounter
-	''' <summary>
-	''' Declared without As, so this field is Object, not String. Any string work on it is
-	''' late-bound, and any value can be stored in it.
-	''' </summary>
-	Dim CurrentJobFile = "yCopy Job.yCopy2"
+	Dim CurrentJobFile As String = "yCopy Job.yCopy2"
 	''' <summary>
 	''' Each status area has a text field paired with an Updated flag, both starting empty and
 	''' False. A new status area needs both.
