@@ -2,6 +2,7 @@ Option Explicit On
 Option Strict On
 
 Imports LibSpacejockControls
+Imports LibSpacejockWin.Globals.modGlobals
 Imports LibSpacejockWin.SJCopy
 
 
@@ -71,7 +72,7 @@ Partial Class frmMain
 			cJob.SetupFilteredFolders()
 		Catch ex As Exception
 			' Errors are logged and swallowed, so cJob can be left only partly updated.
-			LibSpacejockWin.Globals.modGlobals.cLog.AddAction(ex, System.Reflection.MethodBase.GetCurrentMethod())
+			cLog.AddAction(ex, System.Reflection.MethodBase.GetCurrentMethod())
 		End Try
 	End Sub
 
@@ -126,7 +127,7 @@ Partial Class frmMain
 			Me.chkSync.Checked = cJob.Sync
 			Me.chkCountSource.Checked = cJob.DoCount
 		Catch ex As Exception
-			LibSpacejockWin.Globals.modGlobals.cLog.AddAction(ex, System.Reflection.MethodBase.GetCurrentMethod())
+			cLog.AddAction(ex, System.Reflection.MethodBase.GetCurrentMethod())
 		End Try
 	End Sub
 
@@ -160,12 +161,12 @@ Partial Class frmMain
 			If Me.WindowState <> FormWindowState.Normal Then
 				Me.WindowState = FormWindowState.Normal
 				' Window settings are re-read only when leaving minimised or maximised.
-				LibSpacejockWin.Globals.modGlobals.cSettingsW.ReadWindowSettings("Main", Me, True)
+				cSettingsW.ReadWindowSettings("Main", Me, True)
 			End If
 			If Not Me.Visible Then
 				Me.Show()
 			End If
-			LibSpacejockWin.Globals.modGlobals.cDelay.DoEvents()
+			cDelay.DoEvents()
 			Me.ResumeLayout()
 			Me.BringToFront()
 			' Setting TopMost and clearing it raises the window above other applications without
@@ -199,7 +200,7 @@ Partial Class frmMain
 		Try
 			' End stops the process at once without the form's closing events, so settings are
 			' saved here first.
-			Call LibSpacejockWin.Globals.modGlobals.cSettings.SaveSettings(SETTINGS_FILE)
+			Call cSettings.SaveSettings(SETTINGS_FILE)
 			Call Me.Hide()
 			' A tray icon still shown can keep Mono from ending the process.
 			Me.NotifyIcon1.Visible = False
@@ -220,14 +221,14 @@ Partial Class frmMain
 				Call cCounter.StopFill()
 			End If
 		Catch ex As Exception
-			LibSpacejockWin.Globals.modGlobals.cLog.AddAction(ex, System.Reflection.MethodBase.GetCurrentMethod())
+			cLog.AddAction(ex, System.Reflection.MethodBase.GetCurrentMethod())
 		End Try
 		Try
 			If cCleanup IsNot Nothing Then
 				Call cCleanup.PauseUnpause()
 			End If
 		Catch ex As Exception
-			LibSpacejockWin.Globals.modGlobals.cLog.AddAction(ex, System.Reflection.MethodBase.GetCurrentMethod())
+			cLog.AddAction(ex, System.Reflection.MethodBase.GetCurrentMethod())
 		End Try
 		Try
 			If cCopyFolder IsNot Nothing Then
@@ -243,7 +244,7 @@ Partial Class frmMain
 				Me.cmdPause.Text = "Pause"
 			End If
 		Catch ex As Exception
-			LibSpacejockWin.Globals.modGlobals.cLog.AddAction(ex, System.Reflection.MethodBase.GetCurrentMethod())
+			cLog.AddAction(ex, System.Reflection.MethodBase.GetCurrentMethod())
 		End Try
 	End Sub
 
@@ -262,9 +263,9 @@ Partial Class frmMain
 				' Padding with line breaks on both sides keeps the new path off the previous line.
 				' The calls below then strip the doubled and outer breaks.
 				Me.txtSource.Text = Me.txtSource.Text & ControlChars.CrLf & FilePath & ControlChars.CrLf
-				Dim strTemp As String = LibSpacejockWin.Globals.modGlobals.cText.RemoveDblCRLF(Me.txtSource.Text)
-				strTemp = LibSpacejockWin.Globals.modGlobals.cText.RemoveCRLFFromEndF(strTemp)
-				strTemp = LibSpacejockWin.Globals.modGlobals.cText.RemoveCRLFFromStartF(strTemp)
+				Dim strTemp As String = cText.RemoveDblCRLF(Me.txtSource.Text)
+				strTemp = cText.RemoveCRLFFromEndF(strTemp)
+				strTemp = cText.RemoveCRLFFromStartF(strTemp)
 				Me.txtSource.Text = strTemp
 			Next
 		End If

@@ -1,3 +1,5 @@
+Imports LibSpacejockWin.Globals.modGlobals
+
 Partial Friend Class frmMain
     Inherits System.Windows.Forms.Form
 
@@ -50,16 +52,16 @@ Partial Friend Class frmMain
 
             ' Redirected before the first LogEvent so the startup entry goes into the data
             ' folder's log.
-            LibSpacejockWin.Globals.modGlobals.cLog.OverrideLogFilename(IO.Path.Combine(DataPath, "log.txt"))
+            cLog.OverrideLogFilename(IO.Path.Combine(DataPath, "log.txt"))
 
-            LibSpacejockWin.Globals.modGlobals.cLog.LogEvent("yCopy started", True)
+            cLog.LogEvent("yCopy started", True)
 
             cJob = New LibSpacejockWin.SJCopy.clsJob
 
             SETTINGS_FILE = IO.Path.Combine(DataPath, "settings.ini")
 
-            LibSpacejockWin.Globals.modGlobals.cSettings.LoadSettings(SETTINGS_FILE)
-            LibSpacejockWin.Globals.modGlobals.cSettingsW.ReadWindowSettings("Main", Me, True)
+            cSettings.LoadSettings(SETTINGS_FILE)
+            cSettingsW.ReadWindowSettings("Main", Me, True)
 
             frmSplash = New LibSpacejockWin.frmSplash(My.Resources.yCopy2Splash)
             frmSplash.lblStatus.Text = "yCopy2 is loading"
@@ -69,7 +71,7 @@ Partial Friend Class frmMain
                 Application.DoEvents()
             End If
 
-            LibSpacejockWin.Globals.modGlobals.cLog.AddAction("Datapath: " & DataPath)
+            cLog.AddAction("Datapath: " & DataPath)
 
             SuppressChange = False
 
@@ -82,8 +84,8 @@ Partial Friend Class frmMain
                 ' boxes. ExitAfterRun makes DoRun end the process on those errors.
                 QuietRunning = True
 
-                LibSpacejockWin.Globals.modGlobals.cLog.AddAction("Command String: " & strParams)
-                LibSpacejockWin.Globals.modGlobals.cLog.WriteActionsToLog()
+                cLog.AddAction("Command String: " & strParams)
+                cLog.WriteActionsToLog()
 
                 ParseCommandLine(strParams)
                 ExitAfterRun = True
@@ -102,15 +104,15 @@ Partial Friend Class frmMain
 
                 frmSplash.lblStatus.Text = "yCopy2 loaded"
                 Application.DoEvents()
-                LibSpacejockWin.Globals.modGlobals.cDelay.Delay(0.75)
+                cDelay.Delay(0.75)
 
                 frmSplash.Hide()
                 WindowState = FormWindowState.Normal
-                LibSpacejockWin.Globals.modGlobals.cDelay.DoEventsForced()
+                cDelay.DoEventsForced()
 
                 ' Read again after WindowState is set to Normal, so the saved window settings
                 ' apply to the form being shown.
-                LibSpacejockWin.Globals.modGlobals.cSettingsW.ReadWindowSettings("Main", Me, True)
+                cSettingsW.ReadWindowSettings("Main", Me, True)
 
                 Hidden = False
                 Me.Show()
@@ -118,7 +120,7 @@ Partial Friend Class frmMain
             End If
 
         Catch ex As Exception
-            LibSpacejockWin.Globals.modGlobals.cLog.AddAction(ex, System.Reflection.MethodBase.GetCurrentMethod())
+            cLog.AddAction(ex, System.Reflection.MethodBase.GetCurrentMethod())
         End Try
     End Sub
 
@@ -128,19 +130,19 @@ Partial Friend Class frmMain
 
             ' An empty label defaults to today so DateValue below has a date to parse.
             If lblAfterDate.Text = "" Then
-                lblAfterDate.Text = LibSpacejockWin.Globals.modGlobals.cDateSubs.ShortFormatDate(Now)
+                lblAfterDate.Text = cDateSubs.ShortFormatDate(Now)
             End If
 
-            dateResult = LibSpacejockWin.Globals.modGlobals.cGetDate.GetDate("Enter date", DateValue(lblAfterDate.Text))
+            dateResult = cGetDate.GetDate("Enter date", DateValue(lblAfterDate.Text))
 
             ' A result whose OLE date rounds to 0 (Date.MinValue or 30 Dec 1899) is taken as no
             ' date picked, and the label keeps its old value.
             If CLng(dateResult.ToOADate) <> 0 Then
-                lblAfterDate.Text = LibSpacejockWin.Globals.modGlobals.cDateSubs.ShortFormatDate(dateResult)
+                lblAfterDate.Text = cDateSubs.ShortFormatDate(dateResult)
             End If
 
         Catch ex As Exception
-            LibSpacejockWin.Globals.modGlobals.cLog.AddAction(ex, System.Reflection.MethodBase.GetCurrentMethod())
+            cLog.AddAction(ex, System.Reflection.MethodBase.GetCurrentMethod())
         End Try
     End Sub
 
@@ -171,7 +173,7 @@ Partial Friend Class frmMain
             End If
 
         Catch ex As Exception
-            LibSpacejockWin.Globals.modGlobals.cLog.AddAction(ex, System.Reflection.MethodBase.GetCurrentMethod())
+            cLog.AddAction(ex, System.Reflection.MethodBase.GetCurrentMethod())
         End Try
     End Sub
 
@@ -289,7 +291,7 @@ Partial Friend Class frmMain
                             tssSpace.ForeColor = Color.Red
                         End If
                     Catch ex As Exception
-                        LibSpacejockWin.Globals.modGlobals.cLog.AddAction(ex, System.Reflection.MethodBase.GetCurrentMethod())
+                        cLog.AddAction(ex, System.Reflection.MethodBase.GetCurrentMethod())
                     End Try
 
                 End If
@@ -348,7 +350,7 @@ Partial Friend Class frmMain
 
                         End If
                     Catch ex As Exception
-                        LibSpacejockWin.Globals.modGlobals.cLog.AddAction(ex, System.Reflection.MethodBase.GetCurrentMethod())
+                        cLog.AddAction(ex, System.Reflection.MethodBase.GetCurrentMethod())
                     End Try
                 End If
 
@@ -359,7 +361,7 @@ Partial Friend Class frmMain
                 ' Maximum is SetToMax of the cache limit and the current use, plus 1. Value is set
                 ' only inside Minimum..Maximum, because ProgressBar throws on a value outside that
                 ' range.
-                PBCacheMem.Maximum = LibSpacejockWin.Globals.modGlobals.cMath.SetToMax(cCopyFolder.ReadMaxCacheMB, cCopyFolder.ReadCacheUseMB) + 1
+                PBCacheMem.Maximum = cMath.SetToMax(cCopyFolder.ReadMaxCacheMB, cCopyFolder.ReadCacheUseMB) + 1
                 If cCopyFolder.ReadCacheUseMB >= PBCacheMem.Minimum And cCopyFolder.ReadCacheUseMB <= PBCacheMem.Maximum Then
                     PBCacheMem.Value = cCopyFolder.ReadCacheUseMB
                 End If
@@ -386,10 +388,10 @@ Partial Friend Class frmMain
             End If
 
             StatusStrip1.ResumeLayout()
-            LibSpacejockWin.Globals.modGlobals.cDelay.RegularDoEvents()
+            cDelay.RegularDoEvents()
 
         Catch ex As Exception
-            LibSpacejockWin.Globals.modGlobals.cLog.AddAction(ex, System.Reflection.MethodBase.GetCurrentMethod())
+            cLog.AddAction(ex, System.Reflection.MethodBase.GetCurrentMethod())
         End Try
 
     End Sub
@@ -448,10 +450,10 @@ Partial Friend Class frmMain
 
         Try
 
-            LibSpacejockWin.Globals.modGlobals.cDelay.RegularDoEvents()
+            cDelay.RegularDoEvents()
 
         Catch ex As Exception
-            LibSpacejockWin.Globals.modGlobals.cLog.AddAction(ex, System.Reflection.MethodBase.GetCurrentMethod())
+            cLog.AddAction(ex, System.Reflection.MethodBase.GetCurrentMethod())
         End Try
 
     End Sub
@@ -473,7 +475,7 @@ Partial Friend Class frmMain
         Try
 
             tsbCount.Text = "Counting source files"
-            LibSpacejockWin.Globals.modGlobals.cDelay.DoEventsForced()
+            cDelay.DoEventsForced()
 
             cmdDoCount.Enabled = False
 
@@ -489,7 +491,7 @@ Partial Friend Class frmMain
             End If
 
         Catch ex As Exception
-            LibSpacejockWin.Globals.modGlobals.cLog.AddAction(Err.Description, _
+            cLog.AddAction(Err.Description, _
                               System.Reflection.MethodInfo.GetCurrentMethod())
         End Try
 
@@ -511,7 +513,7 @@ Partial Friend Class frmMain
             CountRunning = False
 
         Catch ex As Exception
-            LibSpacejockWin.Globals.modGlobals.cLog.AddAction(ex, System.Reflection.MethodBase.GetCurrentMethod())
+            cLog.AddAction(ex, System.Reflection.MethodBase.GetCurrentMethod())
         End Try
     End Sub
 
@@ -569,17 +571,17 @@ Partial Friend Class frmMain
 
                 For Each parsedsource In cJob.ParsedSources
 
-                    If LibSpacejockWin.Globals.modGlobals.cText.StringsEqual(parsedsource, cJob.ParsedDest(parsedsource)) Then
+                    If cText.StringsEqual(parsedsource, cJob.ParsedDest(parsedsource)) Then
                         strErrorText = "Source and destination folders are the same."
                         bolError = True
                     End If
 
-                    If LibSpacejockWin.Globals.modGlobals.cText.StringContains(parsedsource, cJob.ParsedDest(parsedsource)) Then
+                    If cText.StringContains(parsedsource, cJob.ParsedDest(parsedsource)) Then
                         strErrorText = "Destination folder is contained within the source folder."
                         bolError = True
                     End If
 
-                    If LibSpacejockWin.Globals.modGlobals.cText.StringContains(cJob.ParsedDest(parsedsource), parsedsource) Then
+                    If cText.StringContains(cJob.ParsedDest(parsedsource), parsedsource) Then
                         strErrorText = "Source folder is contained within the destination folder."
                         bolError = True
                     End If
@@ -609,11 +611,11 @@ Partial Friend Class frmMain
                 cmdGo.Text = "Stop"
                 cmdDoCount.Enabled = True
                 tsbCopy.Text = "Beginning copy process"
-                LibSpacejockWin.Globals.modGlobals.cDelay.DoEvents()
+                cDelay.DoEvents()
 
                 ClearInfo()
 
-                LibSpacejockWin.cSubs.BusyBGmouse()
+                cSubs.BusyBGmouse()
 
                 ' New instances each run, so the WithEvents handlers attach to this run's objects.
                 cCleanup = New clsCleanup()
@@ -645,7 +647,7 @@ Partial Friend Class frmMain
             End If
 
         Catch ex As Exception
-            LibSpacejockWin.Globals.modGlobals.cLog.AddAction(ex, System.Reflection.MethodBase.GetCurrentMethod())
+            cLog.AddAction(ex, System.Reflection.MethodBase.GetCurrentMethod())
         End Try
 
     End Sub
