@@ -36,12 +36,12 @@ Friend Class clsCounter
         Dim Folder As String
         TotalFileCount = 0
         For Each Folder In colFolders
-            RaiseEvent FillingFolder(("Counting files in " & Folder))
+            RaiseEvent FillingFolder("Counting files in " & Folder)
             ' Clearing per folder keeps each folder's files from being added to the total twice.
             collFil.Clear()
             ' A date left at its default (year 1) is treated as "no date filter"; any date in 1900
             ' or earlier also counts every file.
-            If [Year](AfterDate) <= 1900 Then
+            If Year(AfterDate) <= 1900 Then
                 cFile.FillFilesRecursed(Folder, ValidExt, collFil)
             Else
                 cFile.FillFilesAfterDateRecursed(Folder, ValidExt, collFil, AfterDate)

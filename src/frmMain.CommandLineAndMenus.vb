@@ -140,7 +140,7 @@ Partial Class frmMain
                 Dim strExtensions As String
                 strExtensions = Mid$(CommandString, InStr(1, CommandString, "EXT=", vbTextCompare) + 4)
                 ' The extension list ends at the first space after "EXT=".
-                If InStr(strExtensions, " ") > 0 Then strExtensions = Strings.Left(strExtensions, InStr(strExtensions, " ", ) - 1)
+                If InStr(strExtensions, " ") > 0 Then strExtensions = Strings.Left(strExtensions, InStr(strExtensions, " ") - 1)
                 CommandString = Trim(Replace(CommandString, "EXT=" & strExtensions, "", , , vbBinaryCompare))
                 txtExtensions.Text = Trim(strExtensions)
                 chkIncludeExt.Checked = True

@@ -1,7 +1,6 @@
 Imports System.Security.Cryptography
 Imports LibSpacejock.Utils
 Imports LibSpacejockWin.SJCopy
-Imports System.Object
 Imports LibSpacejockControls
 Imports LibSpacejockWin
 
