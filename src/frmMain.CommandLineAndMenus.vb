@@ -405,7 +405,9 @@ Partial Class frmMain
         s = cFileSel.GetPath("", "Select a source folder to add", True)
         If s <> "" Then
             ' Sources are added to the end, one folder per line, so the box can hold several
-            ' source folders. The destination picker replaces its text instead.
+            ' source folders. Typed or loaded text ends without a line break, so one goes first.
+            ' The destination picker replaces its text instead.
+            If txtSource.Text <> "" And Not txtSource.Text.EndsWith(vbLf) Then txtSource.Text = txtSource.Text & vbNewLine
             txtSource.Text = txtSource.Text & s & vbNewLine
         End If
     End Sub
